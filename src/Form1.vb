@@ -43,7 +43,6 @@ Public Class Form1
                     ' The line is placed in the input box so the dispatch below treats it like
                     ' typed input.
                     TextBox1.Text = sSplit(I)
-                    ScriptControl.Addcode(sSplit(I))
                     ' The inner Try reports a failing line and lets the following lines still run.
                     Try
                         If TextBox1.Text <> "/DSAL Out" Then
@@ -95,8 +94,7 @@ Public Class Form1
                 End Using
                 Dim sSplit() As String, I As Integer
                 TextBox2.Text = "> DSAL"
-                ' Only CR LF breaks lines, so a file with bare LF endings becomes one line.
-                sSplit = Split(TextBox1.Text, vbCrLf)
+                sSplit = Split(Replace(TextBox1.Text, vbCrLf, vbLf), vbLf)
                 For I = 0 To UBound(sSplit)
                     TextBox2.Text = TextBox2.Text & vbCrLf & sSplit(I)
                 Next
