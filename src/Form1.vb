@@ -81,7 +81,7 @@ Public Class Form1
                     TextBox1.Text = objReader1.ReadToEnd
                 End Using
             Catch ex As Exception
-                Console.WriteLine(ex.Message)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -101,7 +101,7 @@ Public Class Form1
                 TextBox2.Text = TextBox2.Text & vbCrLf & "> DSAL is ready! If you want to run the DSAL file,please enter [/DSAL Out]"
                 TextBox1.Text = ""
             Catch ex As Exception
-                Console.WriteLine(ex.Message)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub

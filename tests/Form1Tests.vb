@@ -121,10 +121,10 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DSALOut_RunsEachLine_RefusesItself_GoesPastErrors()
-        Click("读取DSAL文件ToolStripMenuItem", GB2312File(Join({"function DSAL(){return '一'}", "function DSAL(){return '二'}", "/Language", "JScript", "/DSAL Out", "function DSAL(){return", "function DSAL(){return '三'}"}, vbLf)))
+        Click("读取DSAL文件ToolStripMenuItem", GB2312File(Join({"function DSAL(){return '一'}", "var n = (n || 0) + 1; function DSAL(){return '二' + n}", "/Language", "JScript", "/DSAL Out", "function DSAL(){return", "function DSAL(){return '三'}"}, vbLf)))
         Dim Messages = Typed("/DSAL Out")
+        Assert.Equal({"一", "二1", "警告 | 在代码中启动DSAL是不被允许的行为"}, Messages.Take(3))
         Assert.Equal(5, Messages.Length)
-        Assert.Equal({"一", "二", "警告 | 在代码中启动DSAL是不被允许的行为"}, Messages.Take(3))
         Assert.StartsWith("JScript 语法错误：行 1，", Messages(3))
         Assert.Equal("三", Messages(4))
         Assert.Equal("> JScript" & vbCrLf & "> function DSAL(){return '三'}", Log.Text)
